@@ -390,7 +390,7 @@ Public Class ExaminationOutcomePrintControl
         ' trailing separator, Uri then treats the last folder as a file name and ".." resolves
         ' from its parent. For C:\A\B\ the result is C:\kaigo_D\Datarcv\<officeNo>.
         datacscPath = datacscPath.Substring(0, datacscPath.Length - 1)
-        Dim returnfilePath = "..\kaigo_D\Datarcv\" + officeNo
+        Dim returnfilePath = ("..\kaigo_D\Datarcv\" + officeNo).Replace("\"c, "/"c)
         Dim tarpath As New Uri(datacscPath)
         Dim outFolder As New Uri(tarpath, returnfilePath)
         ied_FilePath.Text = outFolder.LocalPath
@@ -907,12 +907,12 @@ Public Class ExaminationOutcomePrintControl
         ' converted from era style to a western month.
         unitageNotificationHeaderTO.SetTargetYM(DateUtil.ToDominicalMonth(Me.idt_TargetYM.Text))
         unitageNotificationHeaderTO.SetFileName(fileName)
-        unitageNotificationHeaderTO.SetStyleNo(splitData.GetHeaderData(UnitageNotificationHeaders.StyleNumber))
+        unitageNotificationHeaderTO.SetStyleNo(splitData.GetHeaderData(UnitageNotificationHeaders.StyleNo))
         unitageNotificationHeaderTO.SetReportKind(splitData.GetHeaderData(UnitageNotificationHeaders.ReportKind))
         unitageNotificationHeaderTO.SetOfficeNo(splitData.GetHeaderData(UnitageNotificationHeaders.OfficeNo))
         unitageNotificationHeaderTO.SetOfficeName(splitData.GetHeaderData(UnitageNotificationHeaders.officeName))
         unitageNotificationHeaderTO.SetExaminationYM(splitData.GetHeaderData(UnitageNotificationHeaders.ExaminationYm))
-        unitageNotificationHeaderTO.SetCreateYMD(splitData.GetHeaderData(UnitageNotificationHeaders.Creationdate))
+        unitageNotificationHeaderTO.SetCreateYMD(splitData.GetHeaderData(UnitageNotificationHeaders.CreateYMD))
         unitageNotificationHeaderTO.SetPage(splitData.GetHeaderData(UnitageNotificationHeaders.Page))
         unitageNotificationHeaderTO.SetInsuranceAssociationName(splitData.GetHeaderData(UnitageNotificationHeaders.InsuranceAssociationName))
 
@@ -936,7 +936,7 @@ Public Class ExaminationOutcomePrintControl
         unitageNotificationDetailTO.SetOfficeNo(officeNo)
         unitageNotificationDetailTO.SetTargetYM(DateUtil.ToDominicalMonth(Me.idt_TargetYM.Text))
         unitageNotificationDetailTO.SetFileName(fileName)
-        unitageNotificationDetailTO.SetStyleNo(splitData.GetDetailData(rowCount, UnitageNotificationDetails.StyleNumber))
+        unitageNotificationDetailTO.SetStyleNo(splitData.GetDetailData(rowCount, UnitageNotificationDetails.StyleNo))
         unitageNotificationDetailTO.SetReportKind(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ReportKind))
         ' A six-digit insurer number is padded to eight digits with two zeros, so "131011" becomes
         ' "00131011". Other lengths pass through unchanged.
@@ -947,17 +947,17 @@ Public Class ExaminationOutcomePrintControl
         End If
         unitageNotificationDetailTO.SetInsuredNo(splitData.GetDetailData(rowCount, UnitageNotificationDetails.InsuredNo))
         unitageNotificationDetailTO.SetUserName(splitData.GetDetailData(rowCount, UnitageNotificationDetails.username))
-        unitageNotificationDetailTO.SetServiceYM(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceProvidedYM))
-        unitageNotificationDetailTO.SetServiceKindCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.servicekindcide))
+        unitageNotificationDetailTO.SetServiceYM(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceYM))
+        unitageNotificationDetailTO.SetServiceKindCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceKindCode))
         unitageNotificationDetailTO.SetServiceItemCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.serviceItemcode))
         unitageNotificationDetailTO.SetFluctuationUnitage(splitData.GetDetailData(rowCount, UnitageNotificationDetails.FluctuationUnitage))
 
-        Dim substance1 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.Matter)
+        Dim substance1 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.AssessmentReason)
         unitageNotificationDetailTO.SetAssessmentReason(substance1)
         unitageNotificationDetailTO.SetSubstance1(splitData.GetDetailData(rowCount, UnitageNotificationDetails.Substance1))
         unitageNotificationDetailTO.SetSubstance2(splitData.GetDetailData(rowCount, UnitageNotificationDetails.Substance2))
 
-        Dim substance2 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.Matter)
+        Dim substance2 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.AssessmentReason)
         ' Only Matter codes C to G carry the fixed and claimed unit counts inside Substance2.
         ' Other rows leave them unset.
         If substance2.Equals("C") OrElse substance2.Equals("D") OrElse substance2.Equals("E") OrElse substance2.Equals("F") OrElse substance2.Equals("G") Then

@@ -46,9 +46,9 @@ Public Class ReceiveDataTreeNode
     Private FilePath As String
     Public Sub New(ByVal path As String)
         FilePath = path
-        ' Path must contain a backslash, or Substring(-1) throws; the text keeps it, so
-        ' "C:\in\a.dat" shows "\a.dat".
-        Me.Text = path.Substring(path.LastIndexOf("\"))
+        ' Path must contain a path separator, or Substring(-1) throws; the text keeps it, so
+        ' "/in/a.dat" shows "/a.dat".
+        Me.Text = path.Substring(path.LastIndexOf(System.IO.Path.DirectorySeparatorChar))
     End Sub
 
     Public Function GetFilePath() As String
