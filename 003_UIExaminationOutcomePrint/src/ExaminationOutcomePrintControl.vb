@@ -558,9 +558,9 @@ Public Class ExaminationOutcomePrintControl
                     End Try
                 End If
             Else
-                ' Only files with the Archive attribute are offered for deletion. Other files get
-                ' no prompt and no message.
-                If (attr And FileAttributes.Archive) <> 0 Then
+                ' Only files with the Archive attribute, or Normal where the system keeps no archive
+                ' bit (Mono), are offered for deletion. Other files get no prompt and no message.
+                If (attr And (FileAttributes.Archive Or FileAttributes.Normal)) <> 0 Then
                     ' ファイルの場合
                     Dim msgArgs(0) As String
                     msgArgs(0) = System.IO.Path.GetFileName(delFileName)
