@@ -144,6 +144,7 @@ Public Class ScreenTests
         PressOn(CodeNode("731").Nodes(0), 4)
         Dim manager As ReexaminationManager = ReexaminationManager.GetInstance()
         Assert.AreEqual(1, manager.GetUnitageNotificationHeaders("202403").Count)
+        Assert.AreEqual(1, manager.GetExaminationYMs().Count)
         Assert.AreEqual(2, CInt(TestSetup.Scalar("SELECT COUNT(*) FROM T4ZGN02")))
         ' Only assessments C to G are listed back, with the unit counts taken from their text.
         Dim details As IList = manager.GetUnitageNotifications("202404", "731_202404.csv")
