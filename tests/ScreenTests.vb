@@ -68,8 +68,10 @@ Public Class ScreenTests
     End Function
 
     ''' <summary>
-    ''' Runs an action, answering every dialog it opens (messages and print previews) with the
-    ''' given answer, and returns what was shown: a message's id, or "preview".
+    ''' Runs an action, answering every dialog it opens on the screen's thread (messages and print
+    ''' previews) with the given answer, as a user's click would, and returns what was shown: a
+    ''' message's id, or "preview". A dialog on another thread takes no clicks: it is reported as
+    ''' "id on another thread" and closed on its own thread, so that the test fails and ends.
     ''' </summary>
     Private Shared Function Answering(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.Yes) As List(Of String)
         Dim shown As New List(Of String)
@@ -78,6 +80,11 @@ Public Class ScreenTests
             Sub()
                 For Each form As Form In Application.OpenForms
                     If form.Modal AndAlso Not TypeOf form Is ExaminationOutcomePrintControl AndAlso Not TypeOf form Is PrintPreviewForm Then
+                        If form.InvokeRequired Then
+                            shown.Add(form.Text & " on another thread")
+                            form.BeginInvoke(New MethodInvoker(AddressOf form.Close))
+                            Exit For
+                        End If
                         shown.Add(If(TypeOf form Is PrintPreviewDialog, "preview", form.Text))
                         form.DialogResult = If(TypeOf form Is PrintPreviewDialog, DialogResult.Cancel, answer)
                         Exit For

@@ -79,23 +79,35 @@ Namespace Util
             Dim text As String = Resource.UIMessageResource.GetInstance().GetUIMessage(id, args).GetMessage()
             Select Case id.Substring(0, 1)
                 Case "Q"
-                    Return MessageBox.Show(text, id, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    Return Show(text, id, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 Case "W"
-                    Return MessageBox.Show(text, id, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Return Show(text, id, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Case "E"
-                    Return MessageBox.Show(text, id, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return Show(text, id, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Case Else
-                    Return MessageBox.Show(text, id, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return Show(text, id, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Select
         End Function
 
         Public Shared Sub ShowErrorDialog(ByVal ex As Exception)
-            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Sub
 
         Public Shared Sub ShowWarningDialog(ByVal bex As Business.BusinessException)
-            MessageBox.Show(bex.Message, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Show(bex.Message, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Sub
+
+        ''' <summary>
+        ''' A message asked for on another thread than the open screen's is shown on the screen's
+        ''' thread, where alone it takes input; the caller waits for the answer.
+        ''' </summary>
+        Private Shared Function Show(ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon) As DialogResult
+            Dim owner As Form = If(Application.OpenForms.Count > 0, Application.OpenForms(0), Nothing)
+            If owner IsNot Nothing AndAlso owner.InvokeRequired Then
+                Return CType(owner.Invoke(New Func(Of DialogResult)(Function() MessageBox.Show(text, caption, buttons, icon))), DialogResult)
+            End If
+            Return MessageBox.Show(text, caption, buttons, icon)
+        End Function
 
     End Class
 
