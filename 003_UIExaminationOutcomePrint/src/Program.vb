@@ -21,7 +21,6 @@ Module Program
         Application.EnableVisualStyles()
         OfficeLedger.GetInstance().SetLoginOffice(New Office(ConfigurationManager.AppSettings("LoginOfficeNo")))
         Dim screen As New ExaminationOutcomePrintControl()
-        AddHandler screen.FormClosing, Sub(sender, e) screen.DoHandle(e)
         screen.Show(New MenuObserver())
         Application.Run()
     End Sub
