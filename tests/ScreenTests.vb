@@ -217,8 +217,34 @@ Public Class ScreenTests
     End Sub
 
     <Test>
-    Public Sub AMissingManualIsReported()
+    Public Sub TheManualIsReportedMissingOrHandedToTheDesktopsOpener()
         Assert.AreEqual(New String() {"WKM001"}, Press(6).ToArray())
+
+        ' An opener in front of the PATH writes down what it is asked to open.
+        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim manual As String = Path.Combine(bin, "manual", "ExaminationOutcomePrintControl.pdf")
+        Dim opener As String = Path.Combine(bin, "opener")
+        Dim opened As String = Path.Combine(opener, "opened")
+        Directory.CreateDirectory(Path.GetDirectoryName(manual))
+        IO.File.WriteAllText(manual, "%PDF-1.4")
+        Directory.CreateDirectory(opener)
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & opened & "'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & Path.Combine(opener, "xdg-open")).WaitForExit()
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", opener & ":" & searchPath)
+        Try
+            Assert.AreEqual(New String() {}, Press(6).ToArray())
+            Dim waited As Integer = 0
+            Do Until IO.File.Exists(opened) OrElse waited > 50
+                Threading.Thread.Sleep(100)
+                waited += 1
+            Loop
+            Assert.AreEqual(manual, IO.File.ReadAllText(opened).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+            IO.File.Delete(manual)
+        End Try
     End Sub
 
     <Test>

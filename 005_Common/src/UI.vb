@@ -87,7 +87,12 @@ Namespace UI.Hlp
                 Util.MessageBoxViewer.ShowDialog("WKM001", New String() {Path.GetFileName(manual)})
                 Return
             End If
-            System.Diagnostics.Process.Start(manual)
+            ' Mono opens no document by itself: on Unix the desktop's opener does.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                System.Diagnostics.Process.Start("xdg-open", """" & manual & """")
+            Else
+                System.Diagnostics.Process.Start(manual)
+            End If
         End Sub
 
         Private Shared Function GetManualPath(ByVal name As String) As String
