@@ -229,7 +229,7 @@ Public Class ScreenTests
         IO.File.WriteAllText(manual, "%PDF-1.4")
         Directory.CreateDirectory(opener)
         IO.File.Delete(opened)
-        IO.File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & opened & "'" & vbLf)
+        IO.File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & opened & ".new' && mv '" & opened & ".new' '" & opened & "'" & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & Path.Combine(opener, "xdg-open")).WaitForExit()
         Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", opener & ":" & searchPath)

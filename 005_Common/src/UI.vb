@@ -87,7 +87,7 @@ Namespace UI.Hlp
                 Util.MessageBoxViewer.ShowDialog("WKM001", New String() {Path.GetFileName(manual)})
                 Return
             End If
-            ' Mono opens no document by itself: on Unix the desktop's opener does.
+            ' Mono cannot open a document through the shell on Unix: the desktop's opener does.
             If Environment.OSVersion.Platform = PlatformID.Unix Then
                 System.Diagnostics.Process.Start("xdg-open", """" & manual & """")
             Else
