@@ -33,6 +33,7 @@ Public Class ExaminationOutcomePrintControl
     Private identificationNo As String
     Private PrintPreviewForm As New PrintPreviewForm
     Private selectedTreeNode As ReceiveDataTreeNode
+    Private selectedTargetYM As String
     Private messageID As String = String.Empty
     Private ifilenames() As String
 
@@ -192,10 +193,13 @@ Public Class ExaminationOutcomePrintControl
             Case 4
                 '4:印刷ボタン
                 Me.selectedTreeNode = CType(trv_ReceiveData.SelectedNode, ReceiveDataTreeNode)
+                Me.selectedTargetYM = Me.idt_TargetYM.Text
                 ' PrintExaminationOutcome runs on this worker thread while ShowDialog below blocks
                 ' the UI thread. The worker ends the dialog by queuing PrintPreviewFormClose onto
                 ' the preview form, so ShowDialog returns only after printing and any registration
-                ' have finished.
+                ' have finished. The preview form's handle is made first, so that the worker always
+                ' queues onto it, however soon it ends.
+                Dim previewHandle As IntPtr = Me.PrintPreviewForm.Handle
                 Dim printThread As New Threading.Thread(AddressOf PrintExaminationOutcome)
                 printThread.Start()
                 Me.PrintPreviewForm.ShowDialog()
@@ -669,7 +673,7 @@ Public Class ExaminationOutcomePrintControl
                 End Select
             End If
 
-            If Not selectNode.Parent Is Nothing Then
+            If Not selectNode.Parent Is Nothing AndAlso Not receiveDataTO Is Nothing Then
                 Select Case childNodeText(0)
                     Case "721"
                         Dim reportPrint As New ExaminationDecisionReportPrint
@@ -784,43 +788,43 @@ Public Class ExaminationOutcomePrintControl
 
             Dim receiveDataTO As Business.Reexamination.TO.ReceiveData = New Business.Reexamination.TO.ReceiveData
             'ファイル読み込み
-            Dim reader As New StreamReader(filePath, System.Text.Encoding.GetEncoding("Shift_JIS"))
-            Dim dataArr As String()
-            Dim record As String
-            While reader.Peek >= 0
-                record = reader.ReadLine
-                ' All double quotes are removed before splitting on commas, so field positions
-                ' follow the raw comma count.
-                record = record.Replace("""", "")
-                ' In VB a string compared to Nothing equals the empty string, so blank lines are
-                ' skipped.
-                If Not record = Nothing Then
-                    dataArr = record.Split(","c)
+            Using reader As New StreamReader(filePath, System.Text.Encoding.GetEncoding("Shift_JIS"))
+                Dim dataArr As String()
+                Dim record As String
+                While reader.Peek >= 0
+                    record = reader.ReadLine
+                    ' All double quotes are removed before splitting on commas, so field positions
+                    ' follow the raw comma count.
+                    record = record.Replace("""", "")
+                    ' In VB a string compared to Nothing equals the empty string, so blank lines are
+                    ' skipped.
+                    If Not record = Nothing Then
+                        dataArr = record.Split(","c)
 
-                    ' Only lines whose first field is "2" are data. The first letter of field 3
-                    ' routes each one to header, detail or trailer.
-                    If dataArr(CommonFileFormat.CommonFileFormatRecordKind) = "2" Then
-                        ' This is overwritten on each data line, so the value left is from the
-                        ' last one read. It is passed to the 751 print.
-                        identificationNo = dataArr(CommonFileFormat.CommonIdentificationNo)
-                        If dataArr(CommonFileFormat.CommonRecordKind).Length > 0 Then
-                            Select Case dataArr(CommonFileFormat.CommonRecordKind).Substring(0, 1)
+                        ' Only lines whose first field is "2" are data. The first letter of field 3
+                        ' routes each one to header, detail or trailer.
+                        If dataArr(CommonFileFormat.CommonFileFormatRecordKind) = "2" Then
+                            ' This is overwritten on each data line, so the value left is from the
+                            ' last one read. It is passed to the 751 print.
+                            identificationNo = dataArr(CommonFileFormat.CommonIdentificationNo)
+                            If dataArr(CommonFileFormat.CommonRecordKind).Length > 0 Then
+                                Select Case dataArr(CommonFileFormat.CommonRecordKind).Substring(0, 1)
 
-                                Case "H"
-                                    receiveDataTO.SetHeaderData(dataArr)
-                                Case "D"
-                                    receiveDataTO.AddDetailData(dataArr)
-                                Case "T"
-                                    receiveDataTO.AddTrailerData(dataArr)
+                                    Case "H"
+                                        receiveDataTO.SetHeaderData(dataArr)
+                                    Case "D"
+                                        receiveDataTO.AddDetailData(dataArr)
+                                    Case "T"
+                                        receiveDataTO.AddTrailerData(dataArr)
 
-                            End Select
+                                End Select
+                            End If
                         End If
+
                     End If
 
-                End If
-
-            End While
-            reader.Close()
+                End While
+            End Using
             Return receiveDataTO
         Catch ex As Exception
             'その他処理が続行できない不正
@@ -841,26 +845,26 @@ Public Class ExaminationOutcomePrintControl
 
             Dim receiveDataTO As Business.Reexamination.TO.ReceiveData = New Business.Reexamination.TO.ReceiveData
             'ファイル読み込み
-            Dim reader As New StreamReader(filePath, System.Text.Encoding.GetEncoding("Shift_JIS"))
-            Dim dataArr As String()
-            Dim record As String
-            While reader.Peek >= 0
-                record = reader.ReadLine
-                record = record.Replace("""", "")
-                If Not record = Nothing Then
-                    dataArr = record.Split(","c)
+            Using reader As New StreamReader(filePath, System.Text.Encoding.GetEncoding("Shift_JIS"))
+                Dim dataArr As String()
+                Dim record As String
+                While reader.Peek >= 0
+                    record = reader.ReadLine
+                    record = record.Replace("""", "")
+                    If Not record = Nothing Then
+                        dataArr = record.Split(","c)
 
-                    ' 833 files have no header or trailer split. Every data line becomes a detail,
-                    ' and identificationNo is left as it was.
-                    If dataArr(CommonFileFormat.CommonFileFormatRecordKind) = "2" Then
-                        receiveDataTO.AddDetailData(dataArr)
+                        ' 833 files have no header or trailer split. Every data line becomes a detail,
+                        ' and identificationNo is left as it was.
+                        If dataArr(CommonFileFormat.CommonFileFormatRecordKind) = "2" Then
+                            receiveDataTO.AddDetailData(dataArr)
+
+                        End If
 
                     End If
 
-                End If
-
-            End While
-            reader.Close()
+                End While
+            End Using
             Return receiveDataTO
         Catch ex As Exception
             'その他処理が続行できない不正
@@ -903,9 +907,9 @@ Public Class ExaminationOutcomePrintControl
     ''' <remarks></remarks>
     Private Function AssembleUnitageNotificationHeader(ByVal splitData As Business.Reexamination.TO.ReceiveData, ByVal fileName As String) As UnitageNotificationHeader
         Dim unitageNotificationHeaderTO As New UnitageNotificationHeader
-        ' The target month comes from idt_TargetYM, which only tree selection fills, and it is
-        ' converted from era style to a western month.
-        unitageNotificationHeaderTO.SetTargetYM(DateUtil.ToDominicalMonth(Me.idt_TargetYM.Text))
+        ' The target month is what idt_TargetYM, which only tree selection fills, showed when
+        ' print was pressed, converted from era style to a western month.
+        unitageNotificationHeaderTO.SetTargetYM(DateUtil.ToDominicalMonth(Me.selectedTargetYM))
         unitageNotificationHeaderTO.SetFileName(fileName)
         unitageNotificationHeaderTO.SetStyleNo(splitData.GetHeaderData(UnitageNotificationHeaders.StyleNo))
         unitageNotificationHeaderTO.SetReportKind(splitData.GetHeaderData(UnitageNotificationHeaders.ReportKind))
@@ -934,7 +938,7 @@ Public Class ExaminationOutcomePrintControl
 
         Dim officeNo As String = OfficeLedger.GetInstance.GetLoginOffice.GetOfficeNo
         unitageNotificationDetailTO.SetOfficeNo(officeNo)
-        unitageNotificationDetailTO.SetTargetYM(DateUtil.ToDominicalMonth(Me.idt_TargetYM.Text))
+        unitageNotificationDetailTO.SetTargetYM(DateUtil.ToDominicalMonth(Me.selectedTargetYM))
         unitageNotificationDetailTO.SetFileName(fileName)
         unitageNotificationDetailTO.SetStyleNo(splitData.GetDetailData(rowCount, UnitageNotificationDetails.StyleNo))
         unitageNotificationDetailTO.SetReportKind(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ReportKind))
@@ -1027,7 +1031,7 @@ Public Class ExaminationOutcomePrintControl
     Private Function AssembleCarePlanAchievementInfo(ByVal splitData As Business.Reexamination.TO.ReceiveData, ByVal fileName As String) As CarePlanTargetAchievementInfo
         Dim carePlanTargetAchievementInfoTO As New CarePlanTargetAchievementInfo
 
-        carePlanTargetAchievementInfoTO.SetTargetYMM(DateUtil.ToDominicalMonth(Me.idt_TargetYM.Text))
+        carePlanTargetAchievementInfoTO.SetTargetYMM(DateUtil.ToDominicalMonth(Me.selectedTargetYM))
         carePlanTargetAchievementInfoTO.SetFileName(fileName)
         carePlanTargetAchievementInfoTO.SetCarePlanHeader(AssembleCarePlanHeader(splitData))
 
