@@ -83,11 +83,11 @@ Public Class ReexaminationDAO
                 cmd.Parameters.Add(parameter)
             Next
             Dim ret As IList = New ArrayList()
-            Dim dataReader As IDataReader = cmd.ExecuteReader()
-            While dataReader.Read()
-                ret.Add(AssembleReexamination(dataReader))
-            End While
-            dataReader.Close()
+            Using dataReader As IDataReader = cmd.ExecuteReader()
+                While dataReader.Read()
+                    ret.Add(AssembleReexamination(dataReader))
+                End While
+            End Using
             Return ret
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sqlStr, Nothing)

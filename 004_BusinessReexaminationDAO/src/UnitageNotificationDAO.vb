@@ -117,12 +117,12 @@ Public Class UnitageNotificationDAO
             SetFindUnitageNotificationHeadersParameters(cmd, officeNo)
 
             Dim ret As IList = New ArrayList()
-            Dim dataReader As IDataReader = cmd.ExecuteReader()
-            While dataReader.Read()
-                Dim to_temp As UnitageNotificationHeader = AssembleUnitageNotificationHeader(dataReader)
-                ret.Add(to_temp)
-            End While
-            dataReader.Close()
+            Using dataReader As IDataReader = cmd.ExecuteReader()
+                While dataReader.Read()
+                    Dim to_temp As UnitageNotificationHeader = AssembleUnitageNotificationHeader(dataReader)
+                    ret.Add(to_temp)
+                End While
+            End Using
             Return ret
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sqlStr, Nothing)
@@ -143,12 +143,12 @@ Public Class UnitageNotificationDAO
             SetFindUnitageNotificationHeadersParameters(cmd, officeNo, examinationYM)
 
             Dim ret As IList = New ArrayList()
-            Dim dataReader As IDataReader = cmd.ExecuteReader()
-            While dataReader.Read()
-                Dim to_temp As UnitageNotificationHeader = AssembleUnitageNotificationHeader(dataReader)
-                ret.Add(to_temp)
-            End While
-            dataReader.Close()
+            Using dataReader As IDataReader = cmd.ExecuteReader()
+                While dataReader.Read()
+                    Dim to_temp As UnitageNotificationHeader = AssembleUnitageNotificationHeader(dataReader)
+                    ret.Add(to_temp)
+                End While
+            End Using
             Return ret
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sqlStr, Nothing)
@@ -169,12 +169,12 @@ Public Class UnitageNotificationDAO
             SetUnitageNotificationDetailsParameters(cmd, officeNo, targetMonth)
 
             Dim ret As IList = New ArrayList()
-            Dim dataReader As IDataReader = cmd.ExecuteReader()
-            While dataReader.Read()
-                Dim to_temp As UnitageNotificationDetail = AssembleUnitageNotificationDetail(dataReader)
-                ret.Add(to_temp)
-            End While
-            dataReader.Close()
+            Using dataReader As IDataReader = cmd.ExecuteReader()
+                While dataReader.Read()
+                    Dim to_temp As UnitageNotificationDetail = AssembleUnitageNotificationDetail(dataReader)
+                    ret.Add(to_temp)
+                End While
+            End Using
             Return ret
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sqlStr, Nothing)
@@ -195,12 +195,12 @@ Public Class UnitageNotificationDAO
             SetUnitageNotificationDetailsParameters(cmd, officeNo, targetMonth, fileName)
 
             Dim ret As IList = New ArrayList()
-            Dim dataReader As IDataReader = cmd.ExecuteReader()
-            While dataReader.Read()
-                Dim to_temp As UnitageNotificationDetail = AssembleUnitageNotificationDetail(dataReader)
-                ret.Add(to_temp)
-            End While
-            dataReader.Close()
+            Using dataReader As IDataReader = cmd.ExecuteReader()
+                While dataReader.Read()
+                    Dim to_temp As UnitageNotificationDetail = AssembleUnitageNotificationDetail(dataReader)
+                    ret.Add(to_temp)
+                End While
+            End Using
             Return ret
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sqlStr, Nothing)
