@@ -89,13 +89,14 @@ namespace Business.Reexamination {
 				tran.Commit();
 			}
 			catch(DAOException e) {
-				// tran is null only if BeginTransaction itself threw, and then this Rollback
-				// throws instead, hiding the original error.
 				tran.Rollback();
 				throw e;
 			}
 			catch(System.Exception e) {
-				tran.Rollback();
+				// tran is null when BeginTransaction itself threw: there is nothing to roll back.
+				if (tran != null) {
+					tran.Rollback();
+				}
 				// The failing header is logged with the exception so the rejected input can be
 				// traced.
 				LogUtil.WriteLog(e, unitageNotificationHeader);
@@ -135,7 +136,9 @@ namespace Business.Reexamination {
 				throw e;
 			}
 			catch(System.Exception e) {
-				tran.Rollback();
+				if (tran != null) {
+					tran.Rollback();
+				}
 				// The whole list is logged, since the failing element is not tracked.
 				LogUtil.WriteLog(e, unitageNotificationDetail);
 				throw new BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), e);
@@ -246,7 +249,9 @@ namespace Business.Reexamination {
 				throw e;
 			}
 			catch(System.Exception e) {
-				tran.Rollback();
+				if (tran != null) {
+					tran.Rollback();
+				}
 				LogUtil.WriteLog(e, reexamination);
 				throw new BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), e);
 			}
@@ -278,7 +283,9 @@ namespace Business.Reexamination {
 				throw e;
 			}
 			catch(System.Exception e) {
-				tran.Rollback();
+				if (tran != null) {
+					tran.Rollback();
+				}
 				LogUtil.WriteLog(e, reexamination);
 				throw new BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), e);
 			}

@@ -40,7 +40,7 @@ Public Class CarePlanManager
             tran.Rollback()
             Throw
         Catch e As Exception
-            tran.Rollback()
+            If tran IsNot Nothing Then tran.Rollback()
             LogUtil.WriteLog(e, info)
             Throw New Business.BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), e)
         Finally
