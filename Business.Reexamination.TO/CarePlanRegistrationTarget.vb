@@ -10,7 +10,7 @@ Public Class CarePlanRegistrationTarget
         PrefixNumber                   ' 4:都道府県番号
         OfficeNo                       ' 5:事業所番号
         OfficeName                     ' 6:事業所名
-        Creationdate                   ' 7:作成年月日
+        CreationDate                   ' 7:作成年月日
         Page                           ' 8:頁
         InsuranceAssociationName       ' 9:保険者名
     End Enum
@@ -23,9 +23,9 @@ Public Class CarePlanRegistrationTarget
         InsuranceNo                    ' 4:保険者番号
         InsuranceName                  ' 5:保険者名
         InsuredNo                      ' 6:被保険者番号
-        Username                       ' 7:利用者名
-        ServicekindCode                ' 8:サービス種類コード
-        ServiceofficeNo                ' 9:サービス事業所番号
+        UserName                       ' 7:利用者名
+        ServiceKindCode                ' 8:サービス種類コード
+        ServiceOfficeNo                ' 9:サービス事業所番号
         ServiceStartYM                 '10:サービス提供開始年月
         ServiceEndYM                   '11:サービス提供終了年月
     End Enum

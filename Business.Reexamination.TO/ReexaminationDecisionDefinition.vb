@@ -39,7 +39,7 @@ Public Class ReexaminationDecisionDefinition
         ServiceYM                            ' 8:サービス提供年月
         ServiceKindCode                      ' 9:サービス種類コード
         ServiceKindName                      '10:サービス種類
-        ReexamintionReasonCode               '11:再審査理由コード
+        ReexaminationReasonCode              '11:再審査理由コード
         ReexaminationReason                  '12:再審査理由
         ReexaminationOutcomeCode             '13:再審査結果コード
         ''' <summary>

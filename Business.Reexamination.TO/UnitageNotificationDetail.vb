@@ -114,7 +114,7 @@ Public Class UnitageNotificationDetail
     End Function
 #End Region
 
-#Region "Seter"
+#Region "Setter"
     ''' <summary>
     ''' Passing Nothing to a setter replaces the "" default, and the matching getter then returns
     ''' Nothing.

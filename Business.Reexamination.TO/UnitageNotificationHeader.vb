@@ -77,7 +77,7 @@ Public Class UnitageNotificationHeader
     End Function
 #End Region
 
-#Region "Seter"
+#Region "Setter"
     ''' <summary>
     ''' Setters do no validation. Passing Nothing replaces the "" default, and the matching getter
     ''' then returns Nothing.
@@ -114,8 +114,8 @@ Public Class UnitageNotificationHeader
         Me.insuranceAssociationName = insuranceAssociationName
     End Sub
 
-    Public Sub SetCommitteeName(ByVal comitteeName As String)
-        Me.committeeName = comitteeName
+    Public Sub SetCommitteeName(ByVal committeeName As String)
+        Me.committeeName = committeeName
     End Sub
 
     Public Sub SetInformativeMatter(ByVal informativeMatter As String)

@@ -914,8 +914,8 @@ Public Class ExaminationOutcomePrintControl
         unitageNotificationHeaderTO.SetStyleNo(splitData.GetHeaderData(UnitageNotificationHeaders.StyleNo))
         unitageNotificationHeaderTO.SetReportKind(splitData.GetHeaderData(UnitageNotificationHeaders.ReportKind))
         unitageNotificationHeaderTO.SetOfficeNo(splitData.GetHeaderData(UnitageNotificationHeaders.OfficeNo))
-        unitageNotificationHeaderTO.SetOfficeName(splitData.GetHeaderData(UnitageNotificationHeaders.officeName))
-        unitageNotificationHeaderTO.SetExaminationYM(splitData.GetHeaderData(UnitageNotificationHeaders.ExaminationYm))
+        unitageNotificationHeaderTO.SetOfficeName(splitData.GetHeaderData(UnitageNotificationHeaders.OfficeName))
+        unitageNotificationHeaderTO.SetExaminationYM(splitData.GetHeaderData(UnitageNotificationHeaders.ExaminationYM))
         unitageNotificationHeaderTO.SetCreateYMD(splitData.GetHeaderData(UnitageNotificationHeaders.CreateYMD))
         unitageNotificationHeaderTO.SetPage(splitData.GetHeaderData(UnitageNotificationHeaders.Page))
         unitageNotificationHeaderTO.SetInsuranceAssociationName(splitData.GetHeaderData(UnitageNotificationHeaders.InsuranceAssociationName))
@@ -950,10 +950,10 @@ Public Class ExaminationOutcomePrintControl
             unitageNotificationDetailTO.SetInsuranceNo(splitData.GetDetailData(rowCount, UnitageNotificationDetails.InsuranceNo))
         End If
         unitageNotificationDetailTO.SetInsuredNo(splitData.GetDetailData(rowCount, UnitageNotificationDetails.InsuredNo))
-        unitageNotificationDetailTO.SetUserName(splitData.GetDetailData(rowCount, UnitageNotificationDetails.username))
+        unitageNotificationDetailTO.SetUserName(splitData.GetDetailData(rowCount, UnitageNotificationDetails.UserName))
         unitageNotificationDetailTO.SetServiceYM(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceYM))
         unitageNotificationDetailTO.SetServiceKindCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceKindCode))
-        unitageNotificationDetailTO.SetServiceItemCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.serviceItemcode))
+        unitageNotificationDetailTO.SetServiceItemCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceItemCode))
         unitageNotificationDetailTO.SetFluctuationUnitage(splitData.GetDetailData(rowCount, UnitageNotificationDetails.FluctuationUnitage))
 
         Dim substance1 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.AssessmentReason)
@@ -1052,8 +1052,8 @@ Public Class ExaminationOutcomePrintControl
         Dim carePlanKagoTO As New Business.CarePlan.TO.CarePlanHeader
         carePlanKagoTO.SetPrefixNo(splitData.GetHeaderData(CarePlanTargetHeaders.PrefixNumber))
         carePlanKagoTO.SetOfficeNo(splitData.GetHeaderData(CarePlanTargetHeaders.OfficeNo))
-        carePlanKagoTO.SetOfficeName(splitData.GetHeaderData(CarePlanTargetHeaders.officeName))
-        carePlanKagoTO.SetCreateYMD(splitData.GetHeaderData(CarePlanTargetHeaders.Creationdate))
+        carePlanKagoTO.SetOfficeName(splitData.GetHeaderData(CarePlanTargetHeaders.OfficeName))
+        carePlanKagoTO.SetCreateYMD(splitData.GetHeaderData(CarePlanTargetHeaders.CreationDate))
         ' Page must be numeric, because CInt throws on other text.
         carePlanKagoTO.SetPage(CInt(splitData.GetHeaderData(CarePlanTargetHeaders.Page)))
         carePlanKagoTO.SetInsuranceAssociationName(splitData.GetHeaderData(CarePlanTargetHeaders.InsuranceAssociationName))
@@ -1077,9 +1077,9 @@ Public Class ExaminationOutcomePrintControl
         End If
         carePlanKagoDetail.SetInsuranceName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceName))
         carePlanKagoDetail.SetInsuredNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuredNo))
-        carePlanKagoDetail.SetUserName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.Username))
-        carePlanKagoDetail.SetServiceKindCode(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServicekindCode))
-        carePlanKagoDetail.SetServiceOfficeNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceofficeNo))
+        carePlanKagoDetail.SetUserName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.UserName))
+        carePlanKagoDetail.SetServiceKindCode(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceKindCode))
+        carePlanKagoDetail.SetServiceOfficeNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceOfficeNo))
         carePlanKagoDetail.SetServiceStartYM(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceStartYM))
         carePlanKagoDetail.SetServiceEndYM(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceEndYM))
         Return carePlanKagoDetail
