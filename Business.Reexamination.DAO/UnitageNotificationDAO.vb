@@ -119,8 +119,7 @@ Public Class UnitageNotificationDAO
             Dim ret As IList = New ArrayList()
             Using dataReader As IDataReader = cmd.ExecuteReader()
                 While dataReader.Read()
-                    Dim to_temp As UnitageNotificationHeader = AssembleUnitageNotificationHeader(dataReader)
-                    ret.Add(to_temp)
+                    ret.Add(AssembleUnitageNotificationHeader(dataReader))
                 End While
             End Using
             Return ret
@@ -145,8 +144,7 @@ Public Class UnitageNotificationDAO
             Dim ret As IList = New ArrayList()
             Using dataReader As IDataReader = cmd.ExecuteReader()
                 While dataReader.Read()
-                    Dim to_temp As UnitageNotificationHeader = AssembleUnitageNotificationHeader(dataReader)
-                    ret.Add(to_temp)
+                    ret.Add(AssembleUnitageNotificationHeader(dataReader))
                 End While
             End Using
             Return ret
@@ -171,8 +169,7 @@ Public Class UnitageNotificationDAO
             Dim ret As IList = New ArrayList()
             Using dataReader As IDataReader = cmd.ExecuteReader()
                 While dataReader.Read()
-                    Dim to_temp As UnitageNotificationDetail = AssembleUnitageNotificationDetail(dataReader)
-                    ret.Add(to_temp)
+                    ret.Add(AssembleUnitageNotificationDetail(dataReader))
                 End While
             End Using
             Return ret
@@ -197,8 +194,7 @@ Public Class UnitageNotificationDAO
             Dim ret As IList = New ArrayList()
             Using dataReader As IDataReader = cmd.ExecuteReader()
                 While dataReader.Read()
-                    Dim to_temp As UnitageNotificationDetail = AssembleUnitageNotificationDetail(dataReader)
-                    ret.Add(to_temp)
+                    ret.Add(AssembleUnitageNotificationDetail(dataReader))
                 End While
             End Using
             Return ret
