@@ -35,14 +35,14 @@ Public Class ExaminationOutcomePrintControl
     Private selectedTreeNode As ReceiveDataTreeNode
     Private selectedTargetYM As String
     Private messageID As String = String.Empty
-    Private ifilenames() As String
+    Private registeredFileNames() As String
 
     ''' <summary>共通項目定義列挙型</summary>
     ''' <remarks></remarks>
     Private Enum CommonFileFormat
         ''' <summary>レコード種別</summary>
         CommonFileFormatRecordKind = 0
-        ''' <summary>識別番号</summary>
+        ''' <summary>帳票種別</summary>
         CommonRecordKind = 3
         ''' <summary>識別番号</summary>
         CommonIdentificationNo = 2
@@ -61,7 +61,7 @@ Public Class ExaminationOutcomePrintControl
     ''' <param name="sender">処理の起因となったオブジェクト</param>
     ''' <param name="e">イベントハンドラに渡されるデータ</param>
     ''' <remarks></remarks>
-    Private Sub SaishinsaControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ExaminationOutcomePrintControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' idt_TargetYM is filled only by tree selection and supplies the month used when
             ' registering data.
@@ -205,9 +205,9 @@ Public Class ExaminationOutcomePrintControl
                 Me.PrintPreviewForm.ShowDialog()
                 ' messageID is reset to String.Empty at the start of each print, and only the 731
                 ' and 832 cases set it. The completion message therefore appears only after data
-                ' was registered, and ifilenames supplies the file name for it.
+                ' was registered, and registeredFileNames supplies the file name for it.
                 If Not messageID Is String.Empty Then
-                    MessageBoxViewer.ShowDialog(messageID, ifilenames)
+                    MessageBoxViewer.ShowDialog(messageID, registeredFileNames)
                 End If
                 Application.DoEvents()
             Case 5
@@ -261,11 +261,8 @@ Public Class ExaminationOutcomePrintControl
         ' 選択したTreeNodeを取得
         Dim selectedNode As ReceiveDataTreeNode = CType(e.Node, ReceiveDataTreeNode)
 
-        ' 選択したTreeNodeに紐つくファイル情報を取得
-        Dim getFilePath As String = selectedNode.GetFilePath
-
         ' 画面に選択したTreeNodeに紐つくファイルのパスを表示
-        ied_FilePath.Text = getFilePath
+        ied_FilePath.Text = selectedNode.GetFilePath
 
         If Not selectedNode.Parent Is Nothing Then
             Me.dgv_ReceiveDataList1.ClearSelection()
@@ -275,8 +272,8 @@ Public Class ExaminationOutcomePrintControl
             ' For a file node the parent is the code folder, whose text begins with the
             ' three-digit code, and the grandparent is the month node. Month and code nodes fall
             ' through to Case Else because their parents' text does not start with a listed code.
-            Dim commonCheckFileInfo As String = selectedNode.Parent.Text.Substring(0, 3)
-            Select Case commonCheckFileInfo
+            Dim reportCode As String = selectedNode.Parent.Text.Substring(0, 3)
+            Select Case reportCode
                 Case "721"
                     SetFileInfo(selectedNode.Parent.Parent.Text)
 
@@ -389,21 +386,21 @@ Public Class ExaminationOutcomePrintControl
         trv_ReceiveData.BeginUpdate()
         '事業所番号の取得
         Dim officeNo As String = OfficeLedger.GetInstance.GetLoginOffice.GetOfficeNo
-        Dim datacscPath As String = ApplicationInfo.GetInstance.GetApplicationDirectory
+        Dim applicationDirectory As String = ApplicationInfo.GetInstance.GetApplicationDirectory
         ' This drops the last character of the application directory. If that character is a
         ' trailing separator, Uri then treats the last folder as a file name and ".." resolves
         ' from its parent. For C:\A\B\ the result is C:\kaigo_D\Datarcv\<officeNo>.
-        datacscPath = datacscPath.Substring(0, datacscPath.Length - 1)
-        Dim returnfilePath = ("..\kaigo_D\Datarcv\" + officeNo).Replace("\"c, "/"c)
-        Dim tarpath As New Uri(datacscPath)
-        Dim outFolder As New Uri(tarpath, returnfilePath)
-        ied_FilePath.Text = outFolder.LocalPath
-        Dim rootNodeDR As New ReceiveDataTreeNode(outFolder.LocalPath)
+        applicationDirectory = applicationDirectory.Substring(0, applicationDirectory.Length - 1)
+        Dim receiveDataPath = ("..\kaigo_D\Datarcv\" + officeNo).Replace("\"c, "/"c)
+        Dim tarpath As New Uri(applicationDirectory)
+        Dim receiveDataFolder As New Uri(tarpath, receiveDataPath)
+        ied_FilePath.Text = receiveDataFolder.LocalPath
+        Dim rootNodeDR As New ReceiveDataTreeNode(receiveDataFolder.LocalPath)
         rootNodeDR.Text = "受信データ"
         Me.trv_ReceiveData.Nodes.Add(rootNodeDR)
         ' The tree is four levels deep: root, month folders, report-code folders, then CSV files.
         ' Selection and printing read ancestors by position, so this depth must not change.
-        SetTargetYMNodes(outFolder.LocalPath, trv_ReceiveData.TopNode)
+        SetTargetYMNodes(receiveDataFolder.LocalPath, trv_ReceiveData.TopNode)
         rootNodeDR.Expand()
         If Not rootNodeDR.FirstNode Is Nothing Then
             rootNodeDR.FirstNode.Expand()
@@ -657,15 +654,15 @@ Public Class ExaminationOutcomePrintControl
             Dim files(0) As String
             files(0) = selectNodeText
             '伝送年月別識別番号
-            Dim childNodeText As String()
+            Dim codeAndName As String()
             ' The parent's text is "code：name", so element 0 is the report code.
-            childNodeText = Split(selectNode.Parent.Text, "：")
+            codeAndName = Split(selectNode.Parent.Text, "：")
             messageID = String.Empty
             Dim receiveDataTO As Business.Reexamination.TO.ReceiveData = Nothing
             If Not selectNode.Parent Is Nothing Then
                 ' Code 833 is read with SetDataFromCsv833, and all other codes use the H/D/T
                 ' layout.
-                Select Case childNodeText(0)
+                Select Case codeAndName(0)
                     Case "833"
                         receiveDataTO = SetDataFromCsv833(selectNodeFilePath)
                     Case Else
@@ -674,7 +671,7 @@ Public Class ExaminationOutcomePrintControl
             End If
 
             If Not selectNode.Parent Is Nothing AndAlso Not receiveDataTO Is Nothing Then
-                Select Case childNodeText(0)
+                Select Case codeAndName(0)
                     Case "721"
                         Dim reportPrint As New ExaminationDecisionReportPrint
                         reportPrint.Print(receiveDataTO)
@@ -685,7 +682,7 @@ Public Class ExaminationOutcomePrintControl
                         '単位数通知データの登録
                         RegistUnitageNotification(receiveDataTO, selectNodeText)
                         messageID = "IKI016"
-                        ifilenames = files
+                        registeredFileNames = files
                     Case "741"
                         Dim reportPrint As New ReturnEnumerationReportPrint
                         reportPrint.Print(receiveDataTO)
@@ -710,7 +707,7 @@ Public Class ExaminationOutcomePrintControl
                         '介護予防マネジメント費対象者一覧データの登録
                         RegistCarePlanTarget(receiveDataTO, selectNodeText)
                         messageID = "IKI016"
-                        ifilenames = files
+                        registeredFileNames = files
                     Case "833"
                         Dim reportPrint As New CarePlanTargetLedgerInfoReportPrint
                         reportPrint.Print(receiveDataTO)
@@ -956,15 +953,14 @@ Public Class ExaminationOutcomePrintControl
         unitageNotificationDetailTO.SetServiceItemCode(splitData.GetDetailData(rowCount, UnitageNotificationDetails.ServiceItemCode))
         unitageNotificationDetailTO.SetFluctuationUnitage(splitData.GetDetailData(rowCount, UnitageNotificationDetails.FluctuationUnitage))
 
-        Dim substance1 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.AssessmentReason)
-        unitageNotificationDetailTO.SetAssessmentReason(substance1)
+        Dim assessmentReason As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.AssessmentReason)
+        unitageNotificationDetailTO.SetAssessmentReason(assessmentReason)
         unitageNotificationDetailTO.SetSubstance1(splitData.GetDetailData(rowCount, UnitageNotificationDetails.Substance1))
         unitageNotificationDetailTO.SetSubstance2(splitData.GetDetailData(rowCount, UnitageNotificationDetails.Substance2))
 
-        Dim substance2 As String = splitData.GetDetailData(rowCount, UnitageNotificationDetails.AssessmentReason)
-        ' Only Matter codes C to G carry the fixed and claimed unit counts inside Substance2.
+        ' Only assessment reasons C to G carry the fixed and claimed unit counts inside Substance2.
         ' Other rows leave them unset.
-        If substance2.Equals("C") OrElse substance2.Equals("D") OrElse substance2.Equals("E") OrElse substance2.Equals("F") OrElse substance2.Equals("G") Then
+        If assessmentReason.Equals("C") OrElse assessmentReason.Equals("D") OrElse assessmentReason.Equals("E") OrElse assessmentReason.Equals("F") OrElse assessmentReason.Equals("G") Then
             unitageNotificationDetailTO.SetFixationUnitage(GetFixationUnitage(splitData.GetDetailData(rowCount, UnitageNotificationDetails.Substance2)))
             unitageNotificationDetailTO.SetClaimUnitage(GetClaimUnitage(splitData.GetDetailData(rowCount, UnitageNotificationDetails.Substance2)))
         End If
@@ -978,14 +974,14 @@ Public Class ExaminationOutcomePrintControl
     ''' <returns>確定単位数</returns>
     ''' <remarks></remarks>
     Private Function GetFixationUnitage(ByVal substance As String) As String
-        Dim tighteningStartIndex As Integer = substance.IndexOf("（")
-        Dim tighteningEndIndex As Integer = substance.IndexOf("）")
+        Dim fixationStartIndex As Integer = substance.IndexOf("（")
+        Dim fixationEndIndex As Integer = substance.IndexOf("）")
         ' This takes the text inside the first full-width bracket pair, drops 単, narrows
         ' full-width digits and trims. For example, "（１２３単）→（４５６単）" gives "123". Substance2 must
         ' contain the brackets or Substring throws.
-        Dim tightening As String = substance.Substring(tighteningStartIndex + 1, tighteningEndIndex - tighteningStartIndex - 1)
+        Dim fixation As String = substance.Substring(fixationStartIndex + 1, fixationEndIndex - fixationStartIndex - 1)
         '全角を半角へ
-        Return StrConv(tightening.Replace("単", ""), VbStrConv.Narrow, 0).Trim(" "c)
+        Return StrConv(fixation.Replace("単", ""), VbStrConv.Narrow, 0).Trim(" "c)
     End Function
 
     ''' <summary>
@@ -995,14 +991,14 @@ Public Class ExaminationOutcomePrintControl
     ''' <returns>請求単位数</returns>
     ''' <remarks></remarks>
     Private Function GetClaimUnitage(ByVal substance As String) As String
-        Dim tighteningEndIndex As Integer = substance.IndexOf("）")
-        Dim applyStartIndex As Integer = substance.IndexOf("（", tighteningEndIndex)
-        Dim applyEndIndex As Integer = substance.IndexOf("）", applyStartIndex)
+        Dim fixationEndIndex As Integer = substance.IndexOf("）")
+        Dim claimStartIndex As Integer = substance.IndexOf("（", fixationEndIndex)
+        Dim claimEndIndex As Integer = substance.IndexOf("）", claimStartIndex)
         ' The bracket pair after the first closing bracket gets the same treatment, so the example
         ' above gives "456".
-        Dim apply As String = substance.Substring(applyStartIndex + 1, applyEndIndex - applyStartIndex - 1)
+        Dim claim As String = substance.Substring(claimStartIndex + 1, claimEndIndex - claimStartIndex - 1)
         '全角を半角へ
-        Return StrConv(apply.Replace("単", ""), VbStrConv.Narrow, 0).Trim(" "c)
+        Return StrConv(claim.Replace("単", ""), VbStrConv.Narrow, 0).Trim(" "c)
     End Function
 
 #End Region
@@ -1049,15 +1045,15 @@ Public Class ExaminationOutcomePrintControl
     ''' <returns>ケアプランヘッダTO</returns>
     ''' <remarks></remarks>
     Private Function AssembleCarePlanHeader(ByVal splitData As Business.Reexamination.TO.ReceiveData) As CarePlanHeader
-        Dim carePlanKagoTO As New Business.CarePlan.TO.CarePlanHeader
-        carePlanKagoTO.SetPrefixNo(splitData.GetHeaderData(CarePlanTargetHeaders.PrefixNumber))
-        carePlanKagoTO.SetOfficeNo(splitData.GetHeaderData(CarePlanTargetHeaders.OfficeNo))
-        carePlanKagoTO.SetOfficeName(splitData.GetHeaderData(CarePlanTargetHeaders.OfficeName))
-        carePlanKagoTO.SetCreateYMD(splitData.GetHeaderData(CarePlanTargetHeaders.CreationDate))
+        Dim carePlanHeaderTO As New Business.CarePlan.TO.CarePlanHeader
+        carePlanHeaderTO.SetPrefixNo(splitData.GetHeaderData(CarePlanTargetHeaders.PrefixNumber))
+        carePlanHeaderTO.SetOfficeNo(splitData.GetHeaderData(CarePlanTargetHeaders.OfficeNo))
+        carePlanHeaderTO.SetOfficeName(splitData.GetHeaderData(CarePlanTargetHeaders.OfficeName))
+        carePlanHeaderTO.SetCreateYMD(splitData.GetHeaderData(CarePlanTargetHeaders.CreationDate))
         ' Page must be numeric, because CInt throws on other text.
-        carePlanKagoTO.SetPage(CInt(splitData.GetHeaderData(CarePlanTargetHeaders.Page)))
-        carePlanKagoTO.SetInsuranceAssociationName(splitData.GetHeaderData(CarePlanTargetHeaders.InsuranceAssociationName))
-        Return carePlanKagoTO
+        carePlanHeaderTO.SetPage(CInt(splitData.GetHeaderData(CarePlanTargetHeaders.Page)))
+        carePlanHeaderTO.SetInsuranceAssociationName(splitData.GetHeaderData(CarePlanTargetHeaders.InsuranceAssociationName))
+        Return carePlanHeaderTO
     End Function
 
     ''' <summary>
@@ -1068,21 +1064,21 @@ Public Class ExaminationOutcomePrintControl
     ''' <returns>ケアプラン明細TO</returns>
     ''' <remarks></remarks>
     Private Function AssembleCarePlanDetail(ByVal splitData As Business.Reexamination.TO.ReceiveData, ByVal rowCount As Integer) As CarePlanTargetAchievementDetail
-        Dim carePlanKagoDetail As New CarePlanTargetAchievementDetail
+        Dim carePlanDetailTO As New CarePlanTargetAchievementDetail
         ' This is the same padding as the unit-count notice: six digits gain a "00" prefix.
         If splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceNo).Length = 6 Then
-            carePlanKagoDetail.SetInsuranceNo("00" + splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceNo))
+            carePlanDetailTO.SetInsuranceNo("00" + splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceNo))
         Else
-            carePlanKagoDetail.SetInsuranceNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceNo))
+            carePlanDetailTO.SetInsuranceNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceNo))
         End If
-        carePlanKagoDetail.SetInsuranceName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceName))
-        carePlanKagoDetail.SetInsuredNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuredNo))
-        carePlanKagoDetail.SetUserName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.UserName))
-        carePlanKagoDetail.SetServiceKindCode(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceKindCode))
-        carePlanKagoDetail.SetServiceOfficeNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceOfficeNo))
-        carePlanKagoDetail.SetServiceStartYM(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceStartYM))
-        carePlanKagoDetail.SetServiceEndYM(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceEndYM))
-        Return carePlanKagoDetail
+        carePlanDetailTO.SetInsuranceName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuranceName))
+        carePlanDetailTO.SetInsuredNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.InsuredNo))
+        carePlanDetailTO.SetUserName(splitData.GetDetailData(rowCount, CarePlanTargetDetails.UserName))
+        carePlanDetailTO.SetServiceKindCode(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceKindCode))
+        carePlanDetailTO.SetServiceOfficeNo(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceOfficeNo))
+        carePlanDetailTO.SetServiceStartYM(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceStartYM))
+        carePlanDetailTO.SetServiceEndYM(splitData.GetDetailData(rowCount, CarePlanTargetDetails.ServiceEndYM))
+        Return carePlanDetailTO
     End Function
 
 #End Region
