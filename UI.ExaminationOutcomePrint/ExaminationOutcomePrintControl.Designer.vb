@@ -94,7 +94,7 @@ Partial Class ExaminationOutcomePrintControl
         Me.tlb_Sep2 = New System.Windows.Forms.ToolBarButton()
         Me.tlb_btn_Print = New System.Windows.Forms.ToolBarButton()
         Me.tlb_Sep3 = New System.Windows.Forms.ToolBarButton()
-        Me.tlb_Maryuau = New System.Windows.Forms.ToolBarButton()
+        Me.tlb_btn_Manual = New System.Windows.Forms.ToolBarButton()
         Me.tlb_Sep4 = New System.Windows.Forms.ToolBarButton()
         Me.MenuStrip1.SuspendLayout()
         Me.grp_Main.SuspendLayout()
@@ -651,7 +651,7 @@ Partial Class ExaminationOutcomePrintControl
         Me.tlb_Menu.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.tlb_Menu.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
         Me.tlb_Menu.AutoSize = False
-        Me.tlb_Menu.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tlb_btn_Return, Me.tlb_Sep1, Me.tlb_btn_Delete, Me.tlb_Sep2, Me.tlb_btn_Print, Me.tlb_Sep3, Me.tlb_Maryuau, Me.tlb_Sep4})
+        Me.tlb_Menu.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tlb_btn_Return, Me.tlb_Sep1, Me.tlb_btn_Delete, Me.tlb_Sep2, Me.tlb_btn_Print, Me.tlb_Sep3, Me.tlb_btn_Manual, Me.tlb_Sep4})
         Me.tlb_Menu.ButtonSize = New System.Drawing.Size(100, 50)
         Me.tlb_Menu.Divider = False
         Me.tlb_Menu.Dock = System.Windows.Forms.DockStyle.None
@@ -697,11 +697,11 @@ Partial Class ExaminationOutcomePrintControl
         Me.tlb_Sep3.Name = "tlb_Sep3"
         Me.tlb_Sep3.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         '
-        'tlb_Maryuau
+        'tlb_btn_Manual
         '
-        Me.tlb_Maryuau.ImageIndex = 10
-        Me.tlb_Maryuau.Name = "tlb_Maryuau"
-        Me.tlb_Maryuau.Text = "マニュアル"
+        Me.tlb_btn_Manual.ImageIndex = 10
+        Me.tlb_btn_Manual.Name = "tlb_btn_Manual"
+        Me.tlb_btn_Manual.Text = "マニュアル"
         '
         'tlb_Sep4
         '
@@ -771,7 +771,7 @@ Partial Class ExaminationOutcomePrintControl
     Friend WithEvents lbl_ReceiveDataList3 As System.Windows.Forms.Label
     Friend WithEvents dgv_ReceiveDataList4 As System.Windows.Forms.DataGridView
     Friend WithEvents lbl_ReceiveDataList4 As System.Windows.Forms.Label
-    Friend WithEvents tlb_Maryuau As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tlb_btn_Manual As System.Windows.Forms.ToolBarButton
     Friend WithEvents tlb_Sep4 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
     Friend WithEvents idt_TargetYM As CustomControl.CustomTextBox
