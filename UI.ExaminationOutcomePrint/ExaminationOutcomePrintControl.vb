@@ -612,27 +612,27 @@ Public Class ExaminationOutcomePrintControl
             ' Every file at this level is checked before recursing into subfolders. The first
             ' read-only file stops the whole delete before anything is removed.
             Dim files() As String = System.IO.Directory.GetFiles(filePath)
-            Dim index1 As Integer = 0
+            Dim fileIndex As Integer = 0
             If files.Length > 0 Then
                 Do
-                    Dim attr As System.IO.FileAttributes = System.IO.File.GetAttributes(files(index1))
+                    Dim attr As System.IO.FileAttributes = System.IO.File.GetAttributes(files(fileIndex))
                     If (attr And System.IO.FileAttributes.ReadOnly) <> 0 Then
                         ' The message names the folder being checked at this recursion level,
                         ' which is the one holding the read-only file.
                         Dim message As String = UIMessageResource.GetInstance.GetUIMessage("WKB054", msgArgs).GetMessage
                         Throw New Business.BusinessException(message, New Exception)
                     End If
-                    index1 = index1 + 1
-                Loop Until index1 = files.Length
+                    fileIndex = fileIndex + 1
+                Loop Until fileIndex = files.Length
             End If
 
             Dim subdirectories() As String = System.IO.Directory.GetDirectories(filePath)
-            Dim index2 As Integer = 0
+            Dim subdirectoryIndex As Integer = 0
             If subdirectories.Length > 0 Then
                 Do
-                    CheckReadOnly(subdirectories(index2))
-                    index2 = index2 + 1
-                Loop Until index2 = subdirectories.Length
+                    CheckReadOnly(subdirectories(subdirectoryIndex))
+                    subdirectoryIndex = subdirectoryIndex + 1
+                Loop Until subdirectoryIndex = subdirectories.Length
             End If
 
         Catch bex As Business.BusinessException
